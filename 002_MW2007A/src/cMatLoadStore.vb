@@ -5,7 +5,7 @@ Public Class cMatLoadStore
 End Class
 
 Namespace Util
-Module HelperFunctions
+Public Module HelperFunctions
 
     ''' <summary>
     ''' Returns the summary, the details, and the text from "Error in =&gt;" onward. Any failure,
