@@ -82,19 +82,15 @@ Public Module MWSpecialConverters
 
         If MWData.Dimensions(0) = 3 Then
 
-            ReDim MeanMinMax(MWData.Dimensions(0) - 1)
+            ReDim MeanMinMax(MWData.Dimensions(1) - 1)
             For IdxI = 0 To MeanMinMax.GetUpperBound(0)
-                MeanMinMax(IdxI) = CSng(Matrix(0, IdxI))
                 MeanMinMax(IdxI) = CSng(Matrix(1, IdxI))
-                MeanMinMax(IdxI) = CSng(Matrix(2, IdxI))
             Next
         Else
 
-            ReDim MeanMinMax(MWData.Dimensions(1) - 1)
+            ReDim MeanMinMax(MWData.Dimensions(0) - 1)
             For IdxJ = 0 To MeanMinMax.GetUpperBound(0)
-                MeanMinMax(IdxJ) = CSng(Matrix(IdxJ, 0))
                 MeanMinMax(IdxJ) = CSng(Matrix(IdxJ, 1))
-                MeanMinMax(IdxJ) = CSng(Matrix(IdxJ, 2))
             Next
         End If
     End Sub

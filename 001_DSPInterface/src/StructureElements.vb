@@ -23,7 +23,7 @@ Public Module StructureElements
     ' derived. For example, 6 rows with SubframeCount 3 give RxAntennas 2. Leftover rows from an
     ' uneven count are ignored, and SubframeCount 0 throws DivideByZeroException.
     RxAntennas = (Values.GetUpperBound(0) + 1) \ SubframeCount
-    Dim Results(RxAntennas - 1, Values.GetUpperBound(0)) As EnumDefs.sSubFrameResultRx
+    Dim Results(RxAntennas - 1, SubframeCount - 1) As EnumDefs.sSubFrameResultRx
     Dim k As Integer = 0  'Counter for 0 based array
     ' Row k is RxAnt * SubframeCount + Area, so the antenna loop must stay outer and the area loop
     ' inner.

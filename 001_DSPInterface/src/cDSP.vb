@@ -452,8 +452,8 @@ Public Class cDSP
     Dim MyKernelVersion As String
 
     Protected IntProp As stIntProps
-    Protected InDebugFile As String
-    Protected OutDebugFile As String
+    Protected InDebugFile As String = "DSPIn.debug"
+    Protected OutDebugFile As String = "DSPOut.debug"
     ''' <summary>
     ''' Set by RunKernel; True means the kernel call threw.
     ''' </summary>
@@ -558,8 +558,10 @@ Public Class cDSP
     Private Function CreateKernelInput() As Boolean
         Dim Caption As String
         Caption = "create kernel input"
+        Dim Watch As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
         CreateInputStructure()
+        RaiseEvent NewTimingInfo(Caption, CSng(Watch.Elapsed.TotalMilliseconds))
         Return True
     End Function
 
@@ -570,6 +572,7 @@ Public Class cDSP
         If IntProp.DumpMatInFiles And _
        IO.File.Exists(IntProp.DumpMATFilesPath & "\" & InDebugFile) Then IO.File.Delete(IntProp.DumpMATFilesPath & "\" & InDebugFile)
         If IntProp.DumpMatInFiles Then
+            MW_2007A.cMatLoadStore.Store(MWInput, IntProp.DumpMATFilesPath & "\" & InDebugFile)
         End If
         Return True
     End Function
@@ -581,6 +584,7 @@ Public Class cDSP
         If IntProp.DumpMatOutFiles And _
        IO.File.Exists(IntProp.DumpMATFilesPath & "\" & OutDebugFile) Then IO.File.Delete(IntProp.DumpMATFilesPath & "\" & OutDebugFile)
         If Me.KernelCrash = False And IntProp.DumpMatOutFiles Then
+            MW_2007A.cMatLoadStore.Store(Output.KernelRaw, IntProp.DumpMATFilesPath & "\" & OutDebugFile)
         End If
         Return True
     End Function
@@ -588,6 +592,7 @@ Public Class cDSP
     Private Function RunDSPRoutine(ByVal RunAsThread As Boolean) As Boolean
         Dim Caption As String
         Caption = "run kernel"
+        Dim Watch As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
         ' The kernel is loaded on demand here; if it is already loaded, nothing happens.
         SwitchKernel(True)
@@ -607,20 +612,23 @@ Public Class cDSP
         ' DSPValid becomes True only when the kernel call did not throw.
         Dim ok As Boolean = Not KernelCrash
         IntProp.DSPValid = ok
+        RaiseEvent NewTimingInfo(Caption, CSng(Watch.Elapsed.TotalMilliseconds))
         Return ok
     End Function
 
     Private Function ParseKernelOutputs() As Boolean
         Dim Caption As String = "parse kernel outputs"
+        Dim Watch As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
         ' Compact and Verbose differ only in the flag passed to ParseMWArray. Each parsed element
         ' is forwarded through NewMATDebugElement.
         Select Case DebugDepth
             Case eMATDebugDepth.Off
-            Case eMATDebugDepth.Compact : MW_Debugger.ParseMWArray(MeasResults, False)
-            Case eMATDebugDepth.Verbose : MW_Debugger.ParseMWArray(MeasResults, True)
+            Case eMATDebugDepth.Compact : MW_Debugger.ParseMWArray(Output.KernelRaw, False)
+            Case eMATDebugDepth.Verbose : MW_Debugger.ParseMWArray(Output.KernelRaw, True)
         End Select
         CreateOutputStructure()
+        RaiseEvent NewTimingInfo(Caption, CSng(Watch.Elapsed.TotalMilliseconds))
 
         Return True
     End Function
@@ -1075,6 +1083,7 @@ Public Class cDSP
             MathWorks.MATLAB.NET.Utility.MWMCR.TerminateApplication()
             Me.DLL_LOADED = False
         End If
+        Return Me.DLL_LOADED = State
     End Function
 
     Friend Sub InvalidateAll()
@@ -1093,7 +1102,7 @@ Public Class cDSP
         Return Runtime.InteropServices.Marshal.UnsafeAddrOfPinnedArrayElement(Vector, 0)
     End Function
 
-    Protected WithEvents MW_Debugger As MW_2007A.cMW_Util
+    Protected WithEvents MW_Debugger As New MW_2007A.cMW_Util
 #End Region
 
 #Region "Public properties"

@@ -1,7 +1,22 @@
 Imports MathWorks.MATLAB.NET.Utility
 Imports MathWorks.MATLAB.NET.Arrays
 
+''' <summary>
+''' Stores a MATLAB array in a debug file as the text lines of cMW_Util's verbose walk.
+''' </summary>
 Public Class cMatLoadStore
+    Private WithEvents Walker As New cMW_Util
+    Private Lines As New System.Collections.Generic.List(Of String)
+
+    Public Shared Sub Store(ByVal Argument As MWArray, ByVal FileName As String)
+        Dim Dump As New cMatLoadStore
+        Dump.Walker.ParseMWArray(Argument, True)
+        IO.File.WriteAllLines(FileName, Dump.Lines)
+    End Sub
+
+    Private Sub Walker_NewElement(ByVal Text As String) Handles Walker.NewElement
+        Lines.Add(Text)
+    End Sub
 End Class
 
 Namespace Util

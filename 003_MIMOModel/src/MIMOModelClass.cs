@@ -39,11 +39,10 @@ namespace MIMOModel
       // directory part is wanted, so the file name is cut off below.
       string ctfFilePath= assembly.Location;
       
-      // Only a backslash counts as a separator here. If the path has none, LastIndexOf returns -1
-      // and the Remove call below throws ArgumentOutOfRangeException.
-      int lastDelimiter= ctfFilePath.LastIndexOf(@"\");
+      // The platform's directory separator (a backslash on Windows) ends the directory part.
+      int lastDelimiter= ctfFilePath.LastIndexOf(System.IO.Path.DirectorySeparatorChar);
       
-      // Removes everything from the last backslash onward, so "C:\app\bin\MIMOModel.dll" becomes
+      // Removes everything from the last separator onward, so "C:\app\bin\MIMOModel.dll" becomes
       // "C:\app\bin". The directory holding this assembly is what reaches the MWMCR constructor,
       // not the file path.
       ctfFilePath= ctfFilePath.Remove(lastDelimiter, (ctfFilePath.Length - lastDelimiter));
