@@ -90,16 +90,9 @@ namespace MathWorks.MATLAB.NET.Arrays
         {
         }
 
-        public static void DisposeArray(object arrays)
+        public static void DisposeArray(object array)
         {
-            if (arrays is IEnumerable<MWArray>)
-            {
-                foreach (MWArray array in (IEnumerable<MWArray>)arrays) array.Dispose();
-            }
-            else if (arrays is MWArray)
-            {
-                ((MWArray)arrays).Dispose();
-            }
+            if (array is MWArray) ((MWArray)array).Dispose();
         }
     }
 
