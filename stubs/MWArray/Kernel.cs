@@ -105,8 +105,15 @@ namespace MathWorks.MATLAB.NET.Utility
                     throw MatlabError("OFDMAMeasKernel", "Index exceeds matrix dimensions.",
                         "Zone " + zones[j, 0] + " addresses the bursts " + first + " to " + last + " of a burst map with " + b + " rows.");
             }
-            Func<int, int> zoneOfBurst = k => Enumerable.Range(0, z).Where(j => zones[j, 0] == bursts[k, 1]).DefaultIfEmpty(-1).First();
-            Func<int, int, Stats> burstStats = (r, k) => zoneOfBurst(k) < 0 ? samples.Of(r, 0, len - 1) : samples.Of(r, zoneStart(zoneOfBurst(k)), zoneEnd(zoneOfBurst(k)));
+            int[] zoneOfBurst = Enumerable.Range(0, b).Select(k => Enumerable.Range(0, z).Where(j => zones[j, 0] == bursts[k, 1]).DefaultIfEmpty(-1).First()).ToArray();
+            Stats[] record = new Stats[rx];
+            Stats[,] parts = new Stats[rx, s], zoneStats = new Stats[rx, z];
+            for (int r = 0; r < rx; r++)
+            {
+                record[r] = samples.Of(r, 0, len - 1);
+                for (int p = 0; p < s; p++) parts[r, p] = samples.Of(r, partStart(p), partEnd(p));
+                for (int j = 0; j < z; j++) zoneStats[r, j] = samples.Of(r, zoneStart(j), zoneEnd(j));
+            }
 
             double[] carriers = new double[n], pilots = new double[n];
             for (int k = n / 16, data = 0; k < n - n / 16; k++)
@@ -119,13 +126,13 @@ namespace MathWorks.MATLAB.NET.Utility
 
             output["OutOFDMA_SubFrameResultList"] = Table(s, 4, p =>
             {
-                Stats part = samples.Of(0, partStart(p), partEnd(p));
+                Stats part = parts[0, p];
                 return new double[] { partStart(p), partEnd(p), part.Rotation / (2 * Math.PI), Math.Sqrt(part.MeanI * part.MeanI + part.MeanQ * part.MeanQ) };
             });
             output["OutOFDMA_SubFrameResultListRx"] = Table(rx * s, 5, row =>
             {
-                Stats part = samples.Of(row / Math.Max(s, 1), partStart(row % s), partEnd(row % s));
-                Stats preamble = samples.Of(row / Math.Max(s, 1), partStart(row % s), Math.Min(partEnd(row % s), partStart(row % s) + symbol - 1));
+                Stats part = parts[row / s, row % s];
+                Stats preamble = samples.Of(row / s, partStart(row % s), Math.Min(partEnd(row % s), partStart(row % s) + symbol - 1));
                 return new double[] { Db(preamble.Power), Db(preamble.Power), Db(part.Power), Db(part.Power), Db(part.Peak / part.Power) };
             });
             output["OutOFDMA_ZoneResultList"] = Table(z, 10, j => new double[] {
@@ -133,22 +140,22 @@ namespace MathWorks.MATLAB.NET.Utility
                 zones[j, 1] != 0 ? zones[j, 5] : 0, zones[j, 9], zones[j, 10] });
             output["OutOFDMA_ZoneResultListRx"] = Table(rx * z, 8, row =>
             {
-                Stats zone = samples.Of(row / z, zoneStart(row % z), zoneEnd(row % z));
+                Stats zone = zoneStats[row / z, row % z];
                 double dc = zone.MeanI * zone.MeanI + zone.MeanQ * zone.MeanQ;
                 return new double[] { Db(dc / zone.Power), Db(zone.Power), Db(zone.Power), Db(zone.Power), Db(dc),
                     100 * zone.AmplitudeSpread, 100 * zone.AmplitudeSpread, 100 * zone.AmplitudeSpread };
             });
             output["OutOFDMA_ZoneResultListTx"] = Table(tx * z, 7, row =>
             {
-                Stats zone = samples.Of(0, zoneStart(row % z), zoneEnd(row % z));
+                Stats zone = zoneStats[0, row % z];
                 return new double[] { zone.GainImbalance, zone.QuadratureError, zone.MeanI, zone.MeanQ, zone.MeanI / n, zone.MeanQ / n, 0 };
             });
             output["OutOFDMA_BurstResultList"] = Table(b, 7, k => new double[] {
-                bursts[k, 1], bursts[k, 2], bursts[k, 0], zoneOfBurst(k) >= 0 && zones[zoneOfBurst(k), 1] != 0 ? 1 : 0,
+                bursts[k, 1], bursts[k, 2], bursts[k, 0], zoneOfBurst[k] >= 0 && zones[zoneOfBurst[k], 1] != 0 ? 1 : 0,
                 bursts[k, 7], bursts[k, 13], bursts[k, 14] });
             output["OutOFDMA_BurstResultListRx"] = Table(rx * b, 6, row =>
             {
-                Stats burst = burstStats(row / b, row % b);
+                Stats burst = zoneOfBurst[row % b] < 0 ? record[row / b] : zoneStats[row / b, zoneOfBurst[row % b]];
                 double boost = bursts[row % b, 8];
                 return new double[] { bursts[row % b, 9], 100 * burst.AmplitudeSpread, Db(burst.Power) + boost, Db(burst.Power),
                     Db(burst.Power) + boost, Db(burst.MeanI * burst.MeanI + burst.MeanQ * burst.MeanQ) };
@@ -157,24 +164,25 @@ namespace MathWorks.MATLAB.NET.Utility
             output["OutOFDMA_PilotMapping"] = Row(pilots);
 
             // The sample at carrier k of symbol m stands for that carrier's value in that symbol.
-            Stats[] record = Enumerable.Range(0, rx).Select(r => samples.Of(r, 0, len - 1)).ToArray();
             Func<int, int, int, double> evm = (r, m, k) => 100 * Math.Abs(samples.Amplitude(r, m * symbol + cp + k) / record[r].AmplitudeMean - 1);
             Func<int, int, int, double> flat = (r, m, k) => 20 * Math.Log10(samples.Amplitude(r, m * symbol + cp + k) / record[r].AmplitudeMean);
             Func<int, int, int, double> phase = (r, m, k) => samples.Phase(r, m * symbol + cp + k);
             int cells = rx * tx * n;
             output["OutOFDMA_EVMVsCarrierOverall"] = MinMeanMax(rx * n, symbols, (p, m) => evm(p / n, m, p % n));
             output["OutOFDMA_EVMVsSymbolOverall"] = MinMeanMax(rx * symbols, n, (p, k) => evm(p / symbols, p % symbols, k));
-            output["OutOFDMA_IQGainImbalVsSubband"] = MinMeanMax(s, rx, (p, r) => samples.Of(r, partStart(p), partEnd(p)).GainImbalance);
-            output["OutOFDMA_IQQuadErrorVsSubband"] = MinMeanMax(s, rx, (p, r) => samples.Of(r, partStart(p), partEnd(p)).QuadratureError);
-            output["OutOFDMA_FlatVsCarrier"] = MinMeanMax(cells, symbols, (p, m) => flat(p / (tx * n), m, p % n));
+            output["OutOFDMA_IQGainImbalVsSubband"] = MinMeanMax(s, rx, (p, r) => parts[r, p].GainImbalance);
+            output["OutOFDMA_IQQuadErrorVsSubband"] = MinMeanMax(s, rx, (p, r) => parts[r, p].QuadratureError);
+            // The stand-in's channel frequency response is the flatness itself.
+            MWNumericArray flatness = MinMeanMax(cells, symbols, (p, m) => flat(p / (tx * n), m, p % n));
+            output["OutOFDMA_FlatVsCarrier"] = flatness;
             output["OutOFDMA_FlatDiffVsCarrier"] = MinMeanMax(cells, symbols, (p, m) => p % n == 0 ? 0 : flat(p / (tx * n), m, p % n) - flat(p / (tx * n), m, p % n - 1));
             output["OutOFDMA_GroupDelay"] = MinMeanMax(cells, symbols, (p, m) => p % n == 0 ? 0 : Wrap(phase(p / (tx * n), m, p % n) - phase(p / (tx * n), m, p % n - 1)) / (2 * Math.PI));
             output["OutOFDMA_ChannelImpulseResponse"] = MinMeanMax(cells, 1, (p, m) => samples.Amplitude(p / (tx * n), cp + p % n));
-            output["OutOFDMA_ChannelFrequencyResponse"] = MinMeanMax(cells, symbols, (p, m) => flat(p / (tx * n), m, p % n));
+            output["OutOFDMA_ChannelFrequencyResponse"] = flatness;
             output["OutOFDMA_RSSIMean"] = MinMeanMax(rx, 1, (r, m) => Db(record[r].Power));
-            output["OutOFDMA_RSSIStdDev"] = MinMeanMax(rx, 1, (r, m) => StdDev(Enumerable.Range(0, s).Select(p => Db(samples.Of(r, partStart(p), partEnd(p)).Power))));
+            output["OutOFDMA_RSSIStdDev"] = MinMeanMax(rx, 1, (r, m) => StdDev(Enumerable.Range(0, s).Select(p => Db(parts[r, p].Power))));
             output["OutOFDMA_CINRMean"] = MinMeanMax(rx, 1, (r, m) => -Db(record[r].AmplitudeSpread * record[r].AmplitudeSpread));
-            output["OutOFDMA_CINRStdDev"] = MinMeanMax(rx, 1, (r, m) => StdDev(Enumerable.Range(0, s).Select(p => -Db(Math.Pow(samples.Of(r, partStart(p), partEnd(p)).AmplitudeSpread, 2)))));
+            output["OutOFDMA_CINRStdDev"] = MinMeanMax(rx, 1, (r, m) => StdDev(Enumerable.Range(0, s).Select(p => -Db(Math.Pow(parts[r, p].AmplitudeSpread, 2)))));
             return output;
         }
 

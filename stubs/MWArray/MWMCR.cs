@@ -48,7 +48,7 @@ namespace MathWorks.MATLAB.NET.Utility
             if (!initialized) throw new InvalidOperationException("The MATLAB Compiler Runtime is not initialized.");
             MWArray[] results = Kernel.Evaluate(functionName, argsIn);
             if (numArgsOut > results.Length)
-                throw new Exception(functionName + ": Too many output arguments.\n\nError in => " + functionName);
+                throw Kernel.MatlabError(functionName, "Too many output arguments.", "");
             return results.Take(numArgsOut).ToArray();
         }
 
