@@ -449,6 +449,10 @@ Public Class cDSP
     ''' </summary>
     Dim MWInput As MathWorks.MATLAB.NET.Arrays.MWStructArray
     Dim MeasResults As MathWorks.MATLAB.NET.Arrays.MWArray
+    ''' <summary>
+    ''' The I/Q vectors whose addresses the DLL holds, pinned by GetPtr and freed by DisposeMWObjects.
+    ''' </summary>
+    Dim PinnedIQ As New System.Collections.Generic.List(Of GCHandle)
     Dim MyKernelVersion As String
 
     Protected IntProp As stIntProps
@@ -547,8 +551,9 @@ Public Class cDSP
         DisposeMWObjects() : RaiseEvent DSPStepInfo("Dispose all")
         RaiseEvent DSPStepInfo("Switch kernel off")
         ' With UnloadAlways set, the next run reloads the kernel through SwitchKernel(True) in
-        ' RunDSPRoutine. "Switch kernel off" is reported even when the kernel stays loaded.
-        If IntProp.UnloadAlways Then SwitchKernel(False)
+        ' RunDSPRoutine. "Switch kernel off" is reported even when the kernel stays loaded or
+        ' never loaded.
+        If IntProp.UnloadAlways And DSP_Link IsNot Nothing Then SwitchKernel(False)
         RaiseEvent DSPStepInfo("Return")
 
         Return retval
@@ -595,10 +600,12 @@ Public Class cDSP
         Dim Watch As System.Diagnostics.Stopwatch = System.Diagnostics.Stopwatch.StartNew()
 
         ' The kernel is loaded on demand here; if it is already loaded, nothing happens.
-        SwitchKernel(True)
+        ' A kernel that does not load is not run, and the run counts as a kernel crash.
         ' Either way this method returns only after the kernel has finished. RunAsThread chooses
         ' the thread and its priority, not whether the caller blocks.
-        If RunAsThread Then
+        If Not SwitchKernel(True) Then
+            Me.KernelCrash = True
+        ElseIf RunAsThread Then
             Dim t As New System.Threading.Thread(AddressOf RunKernel)
             t.Priority = Threading.ThreadPriority.Highest
             t.Start()
@@ -641,6 +648,10 @@ Public Class cDSP
         MathWorks.MATLAB.NET.Arrays.MWStructArray.DisposeArray(MWInput)
         MWInput.Dispose()
         MWInput = Nothing
+        For Each Handle As GCHandle In PinnedIQ
+            Handle.Free()
+        Next
+        PinnedIQ.Clear()
 
         Return True
     End Function
@@ -1096,9 +1107,11 @@ Public Class cDSP
         RaiseEvent NewMATDebugElement(Text)
     End Sub
     Private Function GetPtr(ByRef Vector() As Single) As IntPtr
+        PinnedIQ.Add(GCHandle.Alloc(Vector, GCHandleType.Pinned))
         Return Runtime.InteropServices.Marshal.UnsafeAddrOfPinnedArrayElement(Vector, 0)
     End Function
     Private Function GetPtr(ByRef Vector() As Double) As IntPtr
+        PinnedIQ.Add(GCHandle.Alloc(Vector, GCHandleType.Pinned))
         Return Runtime.InteropServices.Marshal.UnsafeAddrOfPinnedArrayElement(Vector, 0)
     End Function
 

@@ -112,6 +112,29 @@ Public Class cDSPTests
     End Sub
 
     <Fact>
+    Public Sub RunDSP_FailsWithoutRunningAKernelThatDidNotLoad()
+        ' A file where the runtime lays out the component folder stops the kernel's first load, which
+        ' a new application domain over a copy of the assemblies repeats.
+        Dim Folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "DSPInterfaceNoKernel")
+        IO.Directory.CreateDirectory(IO.Path.Combine(Folder, "MIMOModel_mcr", "IEEE802_16a", "OFDMA16e", "MIMO_Model", "Kernel"))
+        For Each File As String In IO.Directory.GetFiles(AppDomain.CurrentDomain.BaseDirectory)
+            IO.File.Copy(File, IO.Path.Combine(Folder, IO.Path.GetFileName(File)), True)
+        Next
+        IO.File.WriteAllText(IO.Path.Combine(Folder, "MIMOModel_mcr", "MIMOModel"), "")
+        Dim Domain As AppDomain = AppDomain.CreateDomain("NoKernel", Nothing, New AppDomainSetup With {.ApplicationBase = Folder})
+        Domain.DoCallBack(AddressOf RunWithoutKernel)
+        Assert.Equal("False False False", Domain.GetData("Result"))
+        AppDomain.Unload(Domain)
+    End Sub
+
+    Private Shared Sub RunWithoutKernel()
+        Dim Test As New cDSPTests
+        Dim DSP As cDSP = Test.NewDSP()
+        DSP.UnloadAlways = True
+        AppDomain.CurrentDomain.SetData("Result", DSP.KernelLoaded & " " & DSP.RunDSP(False, Test.I, Test.Q) & " " & DSP.DSPValid)
+    End Sub
+
+    <Fact>
     Public Sub DebugDepth_TracesTheKernelOutput()
         Dim DSP As cDSP = NewDSP()
         Dim Lines As New List(Of String)
