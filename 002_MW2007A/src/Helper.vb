@@ -28,7 +28,7 @@ Module Helper
 			Case 1
 				'vector
 				If Fields.Length = 2 Then
-					If Fields(0) > 1 Then
+					If Fields(1) = 1 Then
 						GetDimText = "COLUMN VECTOR (nx1), LENGTH " & Fields(0).ToString
 					Else
 						GetDimText = "ROW VECTOR (1xn), LENGTH " & Fields(1).ToString

@@ -9,6 +9,9 @@ Public Class MW2007ATests
         Assert.True(MW_2007A.Convert.Convert.MWtoCTS(MW_2007A.Convert.Convert.CTStoMW(Matrix, True), Back))
         Assert.Equal(Matrix, Back)
         Assert.Equal(New Integer() {3, 2}, MW_2007A.Convert.Convert.CTStoMW(Matrix, False).Dimensions)
+        ' Vectors become columns unless ColumnVector is False.
+        Assert.Equal(New Integer() {3, 1}, MW_2007A.Convert.Convert.CTStoMW(New Integer() {1, 2, 3}).Dimensions)
+        Assert.Equal(New Integer() {2, 1}, MW_2007A.Convert.Convert.CTStoMW(New Double() {1, 2}).Dimensions)
 
         Dim Value As Integer
         Assert.True(MW_2007A.Convert.Convert.MWtoCTS(MW_2007A.Convert.Convert.CTStoMW(42, True), Value))
@@ -49,7 +52,7 @@ Public Class MW2007ATests
     <Fact>
     Public Sub ParseMWArray_RaisesALinePerElement()
         Dim Data As New MWStructArray(1, 1, New String() {})
-        Data("Values") = MW_2007A.Convert.Convert.CTStoMW(New Double() {1.5, -2}, False)
+        Data("Values") = MW_2007A.Convert.Convert.CTStoMW(New Double() {1.5, -2})
         Data("Name") = New MWCharArray("abc")
         Dim Walker As New MW_2007A.cMW_Util
         Dim Lines As New List(Of String)

@@ -445,15 +445,17 @@ Namespace Convert
             Dim MWNumArr As MathWorks.MATLAB.NET.Arrays.MWNumericArray
 
             MWNumArr = CType(Element(MWArr, AV), MathWorks.MATLAB.NET.Arrays.MWNumericArray)
-            If RealPart Then
-                ValueToSet = CType(MWNumArr.ToVector(MathWorks.MATLAB.NET.Arrays.MWArrayComponent.Real), Byte())
-            Else
-                ValueToSet = CType(MWNumArr.ToVector(MathWorks.MATLAB.NET.Arrays.MWArrayComponent.Imaginary), Byte())
-            End If
-            ' Only the array returned by Element is disposed, never MWArr itself. This line runs
-            ' only after ToVector has returned and ValueToSet is assigned. If the conversion
-            ' throws, it is not reached.
-            MWNumArr.Dispose()
+            Try
+                If RealPart Then
+                    ValueToSet = CType(MWNumArr.ToVector(MathWorks.MATLAB.NET.Arrays.MWArrayComponent.Real), Byte())
+                Else
+                    ValueToSet = CType(MWNumArr.ToVector(MathWorks.MATLAB.NET.Arrays.MWArrayComponent.Imaginary), Byte())
+                End If
+            Finally
+                ' Only the array returned by Element is disposed, never MWArr itself, also when
+                ' the conversion throws.
+                MWNumArr.Dispose()
+            End Try
         End Sub
 
         ''' <summary>
@@ -691,9 +693,9 @@ Namespace Convert
                 If ColumnVector Then
                     ' The first two arguments are the dimensions, and their product must equal
                     ' Value.Length. A length of 4 gives (1, 4) or (4, 1), both holding 4 elements.
-                    NArr = New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Value.Length, Value, CastToDouble, True)
-                Else
                     NArr = New MathWorks.MATLAB.NET.Arrays.MWNumericArray(Value.Length, 1, Value, CastToDouble, True)
+                Else
+                    NArr = New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Value.Length, Value, CastToDouble, True)
                 End If
             Catch ex As Exception
                 If CastToDouble Then
@@ -719,9 +721,9 @@ Namespace Convert
                 ' No Try here, unlike the Integer overload, so a Nothing Value throws
                 ' NullReferenceException to the caller. The False in the CastToDouble position is
                 ' fixed, so this overload has no double option.
-                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Value.Length, Value, False, True)
-            Else
                 Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(Value.Length, 1, Value, False, True)
+            Else
+                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Value.Length, Value, False, True)
             End If
         End Function
 
@@ -735,9 +737,9 @@ Namespace Convert
             If ColumnVector Then
                 ' No CastToDouble parameter, since the data is already Double. This constructor
                 ' call has one argument fewer than the Integer and Single vector calls.
-                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Value.Length, Value, True)
-            Else
                 Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(Value.Length, 1, Value, True)
+            Else
+                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Value.Length, Value, True)
             End If
         End Function
 
@@ -754,9 +756,9 @@ Namespace Convert
             If ColumnVector Then
                 ' Both dimensions come from Real.Length alone. Imag is passed through unchanged
                 ' and is expected to hold the same count.
-                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Real.Length, Real, Imag, CastToDouble, True)
-            Else
                 Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(Real.Length, 1, Real, Imag, CastToDouble, True)
+            Else
+                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Real.Length, Real, Imag, CastToDouble, True)
             End If
         End Function
 
@@ -770,9 +772,9 @@ Namespace Convert
         Public Function CTStoMW(ByRef Real() As Double, ByRef Imag() As Double, Optional ByVal ColumnVector As Boolean = True) As MathWorks.MATLAB.NET.Arrays.MWNumericArray
             If ColumnVector Then
                 ' As in the Single overload, only Real.Length sets the shape; Imag must match it.
-                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Real.Length, Real, Imag, True)
-            Else
                 Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(Real.Length, 1, Real, Imag, True)
+            Else
+                Return New MathWorks.MATLAB.NET.Arrays.MWNumericArray(1, Real.Length, Real, Imag, True)
             End If
         End Function
 
