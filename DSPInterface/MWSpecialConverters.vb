@@ -270,7 +270,7 @@ Public Module MWSpecialConverters
         Dim IdxI As Integer
         Dim LimitLength As Integer
 
-        LimitLength = CType(Mean, System.Array).Length
+        LimitLength = Mean.Length
 
         ReDim MatrixD(LimitLength - 1, 2)
         For IdxI = 0 To LimitLength - 1

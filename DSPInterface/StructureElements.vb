@@ -51,11 +51,11 @@ Public Module StructureElements
     Dim Values(,) As Double = CType(CType(Result, MWNumericArray).ToArray(MWArrayComponent.Real), Double(,))
     ' Same antenna-major layout, but here the antenna count is given and the per-antenna count is
     ' derived. RxAntennas 0 throws DivideByZeroException.
-    Dim SubframeCount As Integer = (Values.GetUpperBound(0) + 1) \ RxAntennas
-    Dim Results(RxAntennas - 1, SubframeCount - 1) As EnumDefs.sZoneResultRx
+    Dim ZoneCount As Integer = (Values.GetUpperBound(0) + 1) \ RxAntennas
+    Dim Results(RxAntennas - 1, ZoneCount - 1) As EnumDefs.sZoneResultRx
     Dim k As Integer = 0  'Counter for 0 based array
     For RxAnt As Integer = 0 To RxAntennas - 1
-      For Area As Integer = 0 To SubframeCount - 1
+      For Area As Integer = 0 To ZoneCount - 1
         Results(RxAnt, Area) = New EnumDefs.sZoneResultRx(Values(k, 0), Values(k, 1), Values(k, 2), Values(k, 3), Values(k, 4), Values(k, 5), Values(k, 6), Values(k, 7))
         k += 1
       Next
@@ -92,11 +92,11 @@ Public Module StructureElements
 
   Public Function ReadBurstResultListRx(ByRef Result As MWArray, ByVal RxAntennas As Integer) As EnumDefs.sBurstResultRx(,)
     Dim Values(,) As Double = CType(CType(Result, MWNumericArray).ToArray(MWArrayComponent.Real), Double(,))
-    Dim SubframeCount As Integer = (Values.GetUpperBound(0) + 1) \ RxAntennas
-    Dim Results(RxAntennas - 1, SubframeCount - 1) As EnumDefs.sBurstResultRx
+    Dim BurstCount As Integer = (Values.GetUpperBound(0) + 1) \ RxAntennas
+    Dim Results(RxAntennas - 1, BurstCount - 1) As EnumDefs.sBurstResultRx
     Dim l As Integer = 0
     For RxAnt As Integer = 0 To RxAntennas - 1
-      For Area As Integer = 0 To SubframeCount - 1
+      For Area As Integer = 0 To BurstCount - 1
         Dim Modulation As EnumDefs.eModulation
         ' Only a failing CInt, such as on NaN or a value beyond Integer range, falls back to
         ' NOT_RECOGNISED. An in-range integer missing from eModulation is kept unchanged.

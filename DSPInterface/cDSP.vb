@@ -258,11 +258,11 @@ Public Class cDSP
         End Property
         Public ReadOnly Property NofLatestAnaBursts() As Integer
             Get
-                Dim Zones As Int32
+                Dim Bursts As Int32
                 Dim mRes As MathWorks.MATLAB.NET.Arrays.MWArray
                 mRes = KernelRaw.GetField(OutputItemNames.NofLatestAnaBursts)
-                MW_2007A.Convert.Convert.MWtoCTS(mRes, Zones)
-                Return Zones
+                MW_2007A.Convert.Convert.MWtoCTS(mRes, Bursts)
+                Return Bursts
             End Get
         End Property
 
@@ -448,7 +448,6 @@ Public Class cDSP
     ''' Created by CreateInputStructure and released by DisposeMWObjects within each RunDSP call.
     ''' </summary>
     Dim MWInput As MathWorks.MATLAB.NET.Arrays.MWStructArray
-    Dim MeasResults As MathWorks.MATLAB.NET.Arrays.MWArray
     ''' <summary>
     ''' The I/Q vectors whose addresses the DLL holds, pinned by GetPtr and freed by DisposeMWObjects.
     ''' </summary>
@@ -494,10 +493,7 @@ Public Class cDSP
     ''' </summary>
     Public ReadOnly Property DLLFileInfo() As System.IO.FileInfo
         Get
-            Dim a As System.Reflection.Assembly
-            a = System.Reflection.Assembly.GetAssembly(DSP_Link.GetType)
-            Dim fi As New IO.FileInfo(a.Location)
-            Return fi
+            Return New IO.FileInfo(System.Reflection.Assembly.GetAssembly(DSP_Link.GetType).Location)
         End Get
     End Property
     Public ReadOnly Property KernelLoaded() As Boolean Implements IDSP.KernelLoaded
@@ -684,8 +680,6 @@ Public Class cDSP
     ''' different input.
     ''' </summary>
     Private Sub CreateInputStructure()
-        Dim x1 As Single() = {}
-        Dim x0 As Single() = {}
         ' Create the entire parameter structure
 
         MWInput = New MathWorks.MATLAB.NET.Arrays.MWStructArray(1, 1, New String() {})
@@ -774,7 +768,6 @@ Public Class cDSP
     End Sub
 
     Private Sub CreateOutputStructure()
-        Dim sleep As Integer() = New Int32(0) {}
         Dim ID As String
         ' ----------------------------
         ' Evaluating subframe results
@@ -896,14 +889,14 @@ Public Class cDSP
             Output.KernelRaw.GetField(ID), Output.IQGainImbalVsSubband)
         Catch ex As Exception
             ' Resets the structure to its default value so no value from an earlier run remains.
-            Output.IQGainImbalVsSubband = CType(Nothing, MWSpecialConverters.sMeanMinMax)
+            Output.IQGainImbalVsSubband = Nothing
         End Try
         ID = OutputItemNames.IQQuadErrorVsSubband
         Try
             MWSpecialConverters.ReadMeanMinMax( _
             Output.KernelRaw.GetField(ID), Output.IQQuadErrorVsSubband)
         Catch ex As Exception
-            Output.IQQuadErrorVsSubband = CType(Nothing, MWSpecialConverters.sMeanMinMax)
+            Output.IQQuadErrorVsSubband = Nothing
         End Try
         ID = OutputItemNames.FlatVsCarrier
         Try
