@@ -1,16 +1,16 @@
 Imports MathWorks.MATLAB.NET.Arrays
 ''' <summary>
-''' Walks an MWArray recursively and raises NewElement once per text line; DebugDepth is shared
+''' Walks an MWArray recursively and raises NewElement once per text line; Indent is shared
 ''' across calls, so one instance should run one walk at a time.
 ''' </summary>
 Public Class cMW_Util
     Event NewElement(ByVal Text As String)
 
-    Dim DebugDepth As String
+    Dim Indent As String
 
     '- PUBLIC SUBS -----------------------------------------------------------------------
     Public Sub ParseMWArray(ByRef Argument As MWArray, ByVal Verbose As Boolean)
-        DebugDepth &= "  "
+        Indent &= "  "
         Dim MWDouble As Double
         Dim MWDoubleImag As Double
         Dim MWString As String
@@ -33,7 +33,7 @@ Public Class cMW_Util
                 Case MWArrayType.Structure
                     MWStructArray = CType(Argument, MWStructArray)
                     ' Zero or one field gives the singular "element".
-                    RaiseEvent NewElement(DebugDepth & "- structure with " & MWStructArray.NumberOfFields.ToString & " element" & CStr(IIf(MWStructArray.NumberOfFields > 1, "s", "")))
+                    RaiseEvent NewElement(Indent & "- structure with " & MWStructArray.NumberOfFields.ToString & " element" & CStr(IIf(MWStructArray.NumberOfFields > 1, "s", "")))
                     ParseMWStruct(MWStructArray, Verbose)
 
                     '- MATLAB array
@@ -42,7 +42,7 @@ Public Class cMW_Util
                     Dimensions = Helper.GetDimText(MWNumericArray.Dimensions)
                     MWNumericType_text = Helper.GetNumText(MWNumericArray)
 
-                    RaiseEvent NewElement(DebugDepth & "- " & Dimensions & " of type " & MWNumericType_text)
+                    RaiseEvent NewElement(Indent & "- " & Dimensions & " of type " & MWNumericType_text)
 
                     If Verbose Then
                         ' MWArray indices are 1-based, and only the first two dimensions are
@@ -50,7 +50,7 @@ Public Class cMW_Util
                         For i = 1 To MWNumericArray.Dimensions(0)
                             For j = 1 To MWNumericArray.Dimensions(1)
                                 MWNumericArrayCurrentElement = MWNumericArray(i, j)
-                                MWString = DebugDepth
+                                MWString = Indent
                                 ' A scalar prints its value alone; larger arrays prefix each value
                                 ' with its index, e.g. "[2:3]".
                                 If MWNumericArray.Dimensions(0) > 1 Or MWNumericArray.Dimensions(1) > 1 Then
@@ -94,23 +94,23 @@ Public Class cMW_Util
                     '- Character
                 Case MWArrayType.Character
                     ' Character and logical data print the whole array even when Verbose is False.
-                    RaiseEvent NewElement(DebugDepth & "- character data")
+                    RaiseEvent NewElement(Indent & "- character data")
                     MWCharArray = CType(Argument, MWCharArray)
-                    RaiseEvent NewElement(DebugDepth & "  <" & MWCharArray.ToString & ">")
+                    RaiseEvent NewElement(Indent & "  <" & MWCharArray.ToString & ">")
 
                     '- Logical
                 Case MWArrayType.Logical
-                    RaiseEvent NewElement(DebugDepth & "- logical data")
+                    RaiseEvent NewElement(Indent & "- logical data")
                     MWLogicalArray = CType(Argument, MWLogicalArray)
-                    RaiseEvent NewElement(DebugDepth & "  <" & MWLogicalArray.ToString & ">")
+                    RaiseEvent NewElement(Indent & "  <" & MWLogicalArray.ToString & ">")
 
                 Case Else
                     '- unsupported type
-                    RaiseEvent NewElement(DebugDepth & "- unsupported type")
+                    RaiseEvent NewElement(Indent & "- unsupported type")
             End Select
         End With
 
-        DebugDepth = Mid(DebugDepth, 1, Len(DebugDepth) - 2)
+        Indent = Mid(Indent, 1, Len(Indent) - 2)
 
     End Sub
 
@@ -119,7 +119,7 @@ Public Class cMW_Util
 
         ' Each field name is printed, then its value one level deeper.
         For i = LBound(MStruct.FieldNames) To UBound(MStruct.FieldNames)
-            RaiseEvent NewElement(DebugDepth & "  > " & MStruct.FieldNames(i))
+            RaiseEvent NewElement(Indent & "  > " & MStruct.FieldNames(i))
             ParseMWArray(MStruct(MStruct.FieldNames(i)), Verbose)
         Next
 
