@@ -470,17 +470,13 @@ internal partial class Module
 	[return: MarshalAs(UnmanagedType.U1)]
 	public static unsafe bool aag(std.s.sentry* h)
 	{
-		bool result;
-		result = *((byte*)h + 4) != 0;
-		return result;
+		return *((byte*)h + 4) != 0;
 	}
 
 	[return: MarshalAs(UnmanagedType.U1)]
 	public static unsafe bool aaj(std.t.sentry* h)
 	{
-		bool result;
-		result = *((byte*)h + 4) != 0;
-		return result;
+		return *((byte*)h + 4) != 0;
 	}
 
 	public static unsafe uint aal(ao* h)
@@ -502,9 +498,7 @@ internal partial class Module
 
 	public static unsafe complex32_s* aan(ao* h)
 	{
-		complex32_s* result;
-		result = *(complex32_s**)((byte*)h + 4);
-		return result;
+		return *(complex32_s**)((byte*)h + 4);
 	}
 
 	/// <summary>
@@ -520,9 +514,7 @@ internal partial class Module
 
 	public static unsafe float* aap(af* h)
 	{
-		float* result;
-		result = *(float**)((byte*)h + 4);
-		return result;
+		return *(float**)((byte*)h + 4);
 	}
 
 	public static unsafe uint aaq(ag* h)
@@ -548,9 +540,7 @@ internal partial class Module
 
 	public static unsafe int* aat(ag* h)
 	{
-		int* result;
-		result = *(int**)((byte*)h + 4);
-		return result;
+		return *(int**)((byte*)h + 4);
 	}
 
 	/// <summary>
@@ -559,23 +549,17 @@ internal partial class Module
 	/// </summary>
 	public static unsafe int InlineIsEqualGUID(_GUID* rguid1, _GUID* rguid2)
 	{
-		int ires;
-		ires = (*(int*)rguid1 == *(int*)rguid2 && *(int*)((byte*)rguid1 + 4) == *(int*)((byte*)rguid2 + 4) && *(int*)((byte*)rguid1 + 8) == *(int*)((byte*)rguid2 + 8) && *(int*)((byte*)rguid1 + 12) == *(int*)((byte*)rguid2 + 12)) ? 1 : 0;
-		return ires;
+		return (*(int*)rguid1 == *(int*)rguid2 && *(int*)((byte*)rguid1 + 4) == *(int*)((byte*)rguid2 + 4) && *(int*)((byte*)rguid1 + 8) == *(int*)((byte*)rguid2 + 8) && *(int*)((byte*)rguid1 + 12) == *(int*)((byte*)rguid2 + 12)) ? 1 : 0;
 	}
 
 	public static unsafe int IsEqualGUID(_GUID* rguid1, _GUID* rguid2)
 	{
-		int result;
-		result = memcmp(rguid1, rguid2, 16u) == 0 ? 1 : 0;
-		return result;
+		return memcmp(rguid1, rguid2, 16u) == 0 ? 1 : 0;
 	}
 
 	public static unsafe void* abt(uint nBytes)
 	{
-		void* result;
-		result = malloc(nBytes);
-		return result;
+		return malloc(nBytes);
 	}
 
 	public static unsafe void abu(void* p)
@@ -588,9 +572,7 @@ internal partial class Module
 	/// </summary>
 	public static unsafe void* InterlockedExchangePointer(void** pp, void* pNew)
 	{
-		void* result;
-		result = (void*)InterlockedExchange((int*)pp, (int)pNew);
-		return result;
+		return (void*)InterlockedExchange((int*)pp, (int)pNew);
 	}
 
 	public static uint abx()
@@ -611,9 +593,7 @@ internal partial class Module
 	/// </summary>
 	public static unsafe char* ocscpy(char* dest, char* src)
 	{
-		char* result;
-		result = (char*)memcpy(dest, src, (uint)(lstrlenW(src) * 2 + 2));
-		return result;
+		return (char*)memcpy(dest, src, (uint)(lstrlenW(src) * 2 + 2));
 	}
 
 	/// <summary>
@@ -668,19 +648,19 @@ internal partial class Module
 	{
 		// Only zero-fills the block. InitializeCriticalSection must still be called separately
 		// (see acg) before the block is entered.
-		memset((void*)checked(h), 0, 24u);
+		memset((void*)h, 0, 24u);
 		return h;
 	}
 
 	public static unsafe int ace(ATL.CComCriticalSection* h)
 	{
-		EnterCriticalSection((_RTL_CRITICAL_SECTION*)checked(h));
+		EnterCriticalSection((_RTL_CRITICAL_SECTION*)h);
 		return 0;
 	}
 
 	public static unsafe int acf(ATL.CComCriticalSection* h)
 	{
-		LeaveCriticalSection((_RTL_CRITICAL_SECTION*)checked(h));
+		LeaveCriticalSection((_RTL_CRITICAL_SECTION*)h);
 		return 0;
 	}
 
@@ -695,27 +675,25 @@ internal partial class Module
 		hRes = 0;
 		try
 		{
-			InitializeCriticalSection((_RTL_CRITICAL_SECTION*)checked(h));
+			InitializeCriticalSection((_RTL_CRITICAL_SECTION*)h);
 		}
-		catch when (true)
+		catch
 		{
-			int result;
 			if (-1073741801 == Marshal.GetExceptionCode())
 			{
-				result = -2147024882;
+				hRes = -2147024882;
 			}
 			else
 			{
-				result = -2147467259;
+				hRes = -2147467259;
 			}
-			hRes = result;
 		}
 		return hRes;
 	}
 
 	public static unsafe int ach(ATL.CComCriticalSection* h)
 	{
-		DeleteCriticalSection((_RTL_CRITICAL_SECTION*)checked(h));
+		DeleteCriticalSection((_RTL_CRITICAL_SECTION*)h);
 		return 0;
 	}
 
@@ -726,19 +704,19 @@ internal partial class Module
 	[SpecialName]
 	public static unsafe ATL.CComAutoCriticalSection* aci(ATL.CComAutoCriticalSection* h)
 	{
-		memset((void*)checked(h), 0, 24u);
+		memset((void*)h, 0, 24u);
 		int hr;
-		hr = acg((ATL.CComCriticalSection*)checked(h));
-		if (checked(hr < 0))
+		hr = acg((ATL.CComCriticalSection*)h);
+		if (hr < 0)
 		{
-			acb(unchecked((int)checked(hr)));
+			acb(hr);
 		}
 		return h;
 	}
 
 	public static unsafe void acj(ATL.CComAutoCriticalSection* h)
 	{
-		DeleteCriticalSection((_RTL_CRITICAL_SECTION*)checked(h));
+		DeleteCriticalSection((_RTL_CRITICAL_SECTION*)h);
 	}
 
 	public static unsafe int ack(ATL.CComFakeCriticalSection* h)
@@ -753,9 +731,7 @@ internal partial class Module
 
 	public static unsafe HINSTANCE__* acm(ATL.CAtlBaseModule* h)
 	{
-		HINSTANCE__* result;
-		result = *(HINSTANCE__**)((byte*)h + 4);
-		return result;
+		return *(HINSTANCE__**)((byte*)h + 4);
 	}
 
 	/// <summary>
@@ -821,7 +797,6 @@ internal partial class Module
 	/// </summary>
 	public static int adj()
 	{
-		int result;
 		uint code;
 		code = GetLastError();
 		uint dwErr;
@@ -833,8 +808,7 @@ internal partial class Module
 		{
 			dwErr = (code & 0xFFFFu) | 0x80070000u;
 		}
-		result = (int)dwErr;
-		return result;
+		return (int)dwErr;
 	}
 
 	/// <summary>
@@ -842,7 +816,6 @@ internal partial class Module
 	/// </summary>
 	public static int adk(uint nError)
 	{
-		int result;
 		uint dwErr;
 		if ((int)nError <= 0)
 		{
@@ -852,8 +825,7 @@ internal partial class Module
 		{
 			dwErr = (nError & 0xFFFFu) | 0x80070000u;
 		}
-		result = (int)dwErr;
-		return result;
+		return (int)dwErr;
 	}
 
 	[SpecialName]
@@ -906,16 +878,12 @@ internal partial class Module
 
 	public static unsafe char* adr(ATL.CComBSTR* h)
 	{
-		char* result;
-		result = *(char**)h;
-		return result;
+		return *(char**)h;
 	}
 
 	public static unsafe char** ads(ATL.CComBSTR* h)
 	{
-		char** result;
-		result = checked((char**)h);
-		return result;
+		return (char**)h;
 	}
 
 	public static unsafe char* adt(ATL.CComBSTR* h)
@@ -956,9 +924,7 @@ internal partial class Module
 
 	public static unsafe int adw(ATL.CComVariant* h, tagVARIANT* pSrc)
 	{
-		int result;
-		result = VariantCopy((tagVARIANT*)h, pSrc);
-		return result;
+		return VariantCopy((tagVARIANT*)h, pSrc);
 	}
 
 	/// <summary>
@@ -1011,26 +977,20 @@ internal partial class Module
 	/// </summary>
 	public static unsafe void* aed(ATL.CHandle* h)
 	{
-		void* result;
 		void* m;
 		m = *(void**)h;
 		*(void**)h = null;
-		result = m;
-		return result;
+		return m;
 	}
 
 	public static unsafe int aee(ATL.CAtlComModule* h, int bRegTypeLib, _GUID* pCLSID)
 	{
-		int result;
-		result = ahn((ATL._ATL_COM_MODULE70*)h, bRegTypeLib, pCLSID);
-		return result;
+		return ahn((ATL._ATL_COM_MODULE70*)h, bRegTypeLib, pCLSID);
 	}
 
 	public static unsafe int aef(ATL.CAtlComModule* h, int bRegTypeLib, _GUID* pCLSID)
 	{
-		int result;
-		result = aho((ATL._ATL_COM_MODULE70*)h, bRegTypeLib, pCLSID);
-		return result;
+		return aho((ATL._ATL_COM_MODULE70*)h, bRegTypeLib, pCLSID);
 	}
 
 	[SpecialName]
@@ -1083,19 +1043,17 @@ internal partial class Module
 	/// </summary>
 	public static unsafe int aep(ATL.CAtlModule* h)
 	{
-		return InterlockedIncrement((int*)checked((int*)h + 2 * 4 / 4));
+		return InterlockedIncrement(checked((int*)h + 2));
 	}
 
 	public static unsafe int aeq(ATL.CAtlModule* h)
 	{
-		return InterlockedDecrement((int*)checked((int*)h + 2 * 4 / 4));
+		return InterlockedDecrement(checked((int*)h + 2));
 	}
 
 	public static unsafe int aer(ATL.CAtlModule* h)
 	{
-		int result;
-		result = *(int*)((byte*)h + 8);
-		return result;
+		return *(int*)((byte*)h + 8);
 	}
 
 	/// <summary>
@@ -1135,30 +1093,22 @@ internal partial class Module
 	/// </summary>
 	public static unsafe int aew(ATL.CComModule* h, sbyte* lpszRes, int bRegister, ATL._ATL_REGMAP_ENTRY* pMapEntries)
 	{
-		int hr;
-		hr = -2147467259;
-		return hr;
+		return -2147467259;
 	}
 
 	public static unsafe int aew(ATL.CComModule* h, uint nResID, int bRegister, ATL._ATL_REGMAP_ENTRY* pMapEntries)
 	{
-		int hr;
-		hr = -2147467259;
-		return hr;
+		return -2147467259;
 	}
 
 	public static unsafe int aex(ATL.CComModule* h, sbyte* lpszRes, int bRegister, ATL._ATL_REGMAP_ENTRY* pMapEntries)
 	{
-		int result;
-		result = ahd((ATL.CAtlModule*)h, lpszRes, bRegister, pMapEntries);
-		return result;
+		return ahd((ATL.CAtlModule*)h, lpszRes, bRegister, pMapEntries);
 	}
 
 	public static unsafe int aex(ATL.CComModule* h, uint nResID, int bRegister, ATL._ATL_REGMAP_ENTRY* pMapEntries)
 	{
-		int result;
-		result = ahd((ATL.CAtlModule*)h, nResID, bRegister, pMapEntries);
-		return result;
+		return ahd((ATL.CAtlModule*)h, nResID, bRegister, pMapEntries);
 	}
 
 	public static unsafe void aez(ATL.dn* h)
@@ -1206,9 +1156,7 @@ internal partial class Module
 
 	public static unsafe HKEY__* afd(ATL.CRegKey* h)
 	{
-		HKEY__* result;
-		result = *(HKEY__**)h;
-		return result;
+		return *(HKEY__**)h;
 	}
 
 	/// <summary>
@@ -1216,12 +1164,10 @@ internal partial class Module
 	/// </summary>
 	public static unsafe HKEY__* afe(ATL.CRegKey* h)
 	{
-		HKEY__* result;
 		HKEY__* m_hKey;
 		m_hKey = *(HKEY__**)h;
 		*(HKEY__**)h = null;
-		result = m_hKey;
-		return result;
+		return m_hKey;
 	}
 
 	public static unsafe void aff(ATL.CRegKey* h, HKEY__* hKey)
@@ -1292,9 +1238,7 @@ internal partial class Module
 	[return: MarshalAs(UnmanagedType.U1)]
 	public static unsafe bool afp(sbyte* k1, sbyte* k2)
 	{
-		bool result;
-		result = lstrcmpiA(k1, k2) == 0;
-		return result;
+		return lstrcmpiA(k1, k2) == 0;
 	}
 
 	/// <summary>
@@ -1638,7 +1582,7 @@ internal partial class Module
 	public static unsafe void ail(ATL.er* h)
 	{
 		ATL.er* m_crSec;
-		m_crSec = (ATL.er*)checked((int*)h + 1 * 4 / 4);
+		m_crSec = (ATL.er*)checked((int*)h + 1);
 		DeleteCriticalSection((_RTL_CRITICAL_SECTION*)m_crSec);
 	}
 
@@ -1733,13 +1677,13 @@ internal partial class Module
 	/// </summary>
 	public static unsafe int ajf(CRSSCritSec* h, uint dwTimeout)
 	{
-		EnterCriticalSection((_RTL_CRITICAL_SECTION*)checked((int*)h + 3 * 4 / 4));
+		EnterCriticalSection((_RTL_CRITICAL_SECTION*)checked((int*)h + 3));
 		return 1;
 	}
 
 	public static unsafe int ajg(CRSSCritSec* h)
 	{
-		LeaveCriticalSection((_RTL_CRITICAL_SECTION*)checked((int*)h + 3 * 4 / 4));
+		LeaveCriticalSection((_RTL_CRITICAL_SECTION*)checked((int*)h + 3));
 		return 1;
 	}
 
@@ -1748,12 +1692,12 @@ internal partial class Module
 	/// </summary>
 	public static unsafe void ajn(CRentaNex* h)
 	{
-		InterlockedIncrement((int*)checked((int*)h + 25 * 4 / 4));
+		InterlockedIncrement(checked((int*)h + 25));
 	}
 
 	public static unsafe void ajo(CRentaNex* h)
 	{
-		InterlockedDecrement((int*)checked((int*)h + 25 * 4 / 4));
+		InterlockedDecrement(checked((int*)h + 25));
 	}
 
 	[SpecialName]
@@ -1761,7 +1705,7 @@ internal partial class Module
 	{
 		ATL.er* m_crSec;
 		*(int*)h = 0;
-		m_crSec = (ATL.er*)checked((int*)h + 1 * 4 / 4);
+		m_crSec = (ATL.er*)checked((int*)h + 1);
 		aci((ATL.CComAutoCriticalSection*)m_crSec);
 		return h;
 	}
@@ -1898,16 +1842,12 @@ internal partial class Module
 
 	public static unsafe sbyte* aku(ATL.db* h)
 	{
-		sbyte* result;
-		result = *(sbyte**)h;
-		return result;
+		return *(sbyte**)h;
 	}
 
 	public static unsafe sbyte* akv(ATL.db* h, uint nElements)
 	{
-		sbyte* result;
-		result = checked((sbyte*)(unchecked(ans(h, nElements))));
-		return result;
+		return ans(h, nElements);
 	}
 
 	/// <summary>
@@ -1925,9 +1865,7 @@ internal partial class Module
 
 	public static unsafe sbyte* aky(ATL.da* h)
 	{
-		sbyte* result;
-		result = *(sbyte**)h;
-		return result;
+		return *(sbyte**)h;
 	}
 
 	[SpecialName]
@@ -2142,16 +2080,12 @@ internal partial class Module
 
 	public static unsafe sbyte* alw(ATL.dt* h)
 	{
-		sbyte* result;
-		result = *(sbyte**)h;
-		return result;
+		return *(sbyte**)h;
 	}
 
 	public static unsafe sbyte* alx(ATL.dt* h, uint nElements)
 	{
-		sbyte* result;
-		result = checked((sbyte*)(unchecked(anz(h, nElements))));
-		return result;
+		return anz(h, nElements);
 	}
 
 	[SpecialName]
@@ -2171,16 +2105,12 @@ internal partial class Module
 
 	public static unsafe sbyte* ama(ATL.dx* h)
 	{
-		sbyte* result;
-		result = *(sbyte**)h;
-		return result;
+		return *(sbyte**)h;
 	}
 
 	public static unsafe sbyte* amb(ATL.dx* h, uint nElements)
 	{
-		sbyte* result;
-		result = checked((sbyte*)(unchecked(aob(h, nElements))));
-		return result;
+		return aob(h, nElements);
 	}
 
 	[SpecialName]
@@ -2200,16 +2130,12 @@ internal partial class Module
 
 	public static unsafe byte* ame(ATL.dy* h)
 	{
-		byte* result;
-		result = *(byte**)h;
-		return result;
+		return *(byte**)h;
 	}
 
 	public static unsafe byte* amf(ATL.dy* h, uint nElements)
 	{
-		byte* result;
-		result = checked((byte*)(unchecked(aod(h, nElements))));
-		return result;
+		return aod(h, nElements);
 	}
 
 	[SpecialName]
@@ -2221,23 +2147,17 @@ internal partial class Module
 
 	public static unsafe ITypeLib* ami(ATL.fn* h)
 	{
-		ITypeLib* result;
-		result = *(ITypeLib**)h;
-		return result;
+		return *(ITypeLib**)h;
 	}
 
 	public static unsafe ITypeLib** amj(ATL.fn* h)
 	{
-		ITypeLib** result;
-		result = checked((ITypeLib**)h);
-		return result;
+		return (ITypeLib**)h;
 	}
 
 	public static unsafe ATL.hb* amk(ATL.fn* h)
 	{
-		ATL.hb* result;
-		result = *(ATL.hb**)h;
-		return result;
+		return *(ATL.hb**)h;
 	}
 
 	[SpecialName]
@@ -2249,16 +2169,12 @@ internal partial class Module
 
 	public static unsafe ICatRegister** amn(ATL.fo* h)
 	{
-		ICatRegister** result;
-		result = checked((ICatRegister**)h);
-		return result;
+		return (ICatRegister**)h;
 	}
 
 	public static unsafe ATL.hc* amo(ATL.fo* h)
 	{
-		ATL.hc* result;
-		result = *(ATL.hc**)h;
-		return result;
+		return *(ATL.hc**)h;
 	}
 
 	[SpecialName]
@@ -2373,7 +2289,7 @@ internal partial class Module
 	public static unsafe void* anr(CPropHolder* h, uint p)
 	{
 		awn(h);
-		if (checked((p & 1) != 0))
+		if ((p & 1) != 0)
 		{
 			delete((void*)h);
 		}
@@ -2550,17 +2466,13 @@ internal partial class Module
 	[return: MarshalAs(UnmanagedType.U1)]
 	public static unsafe bool aol(std.q.sentry* h)
 	{
-		bool result;
-		result = *((byte*)h + 4) != 0;
-		return result;
+		return *((byte*)h + 4) != 0;
 	}
 
 	[return: MarshalAs(UnmanagedType.U1)]
 	public static unsafe bool aoo(std.r.sentry* h)
 	{
-		bool result;
-		result = *((byte*)h + 4) != 0;
-		return result;
+		return *((byte*)h + 4) != 0;
 	}
 
 	/// <summary>
@@ -2638,9 +2550,9 @@ internal partial class Module
 			}
 			else
 			{
-				p = (ATL.er*)((int*)h + 1 * 4 / 4);
+				p = (ATL.er*)((int*)h + 1);
 			}
-			ail((ATL.er*)p);
+			ail(p);
 		}
 	}
 
@@ -2716,17 +2628,17 @@ internal partial class Module
 
 	public static unsafe uint aqb(ATL.gq* h)
 	{
-		return checked((uint)InterlockedIncrement((int*)checked((int*)h + 25 * 4 / 4)));
+		return checked((uint)InterlockedIncrement(checked((int*)h + 25)));
 	}
 
 	public static unsafe int aqf(ATL.gr* h)
 	{
-		return awo((CRentaNex*)checked((int*)h + 3 * 4 / 4));
+		return awo((CRentaNex*)checked((int*)h + 3));
 	}
 
 	public static unsafe uint aqh(ATL.gr* h)
 	{
-		return checked((uint)InterlockedIncrement((int*)checked((int*)h + 1 * 4 / 4)));
+		return checked((uint)InterlockedIncrement(checked((int*)h + 1)));
 	}
 
 	[SpecialName]
