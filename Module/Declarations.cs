@@ -9,8 +9,8 @@ internal partial class Module
 	public static uint rn;
 	public static bool rf;
 	public static float mt;
-	public static bool ty;
-	public static unsafe ATL.CAtlModule* uo;
+	public static bool m_bInitFailed;
+	public static unsafe ATL.CAtlModule* _pAtlModule;
 
 	[MethodImpl(MethodImplOptions.PreserveSig | MethodImplOptions.Unmanaged), SuppressUnmanagedCodeSecurity]
 	public extern static unsafe void aah(std.s._Sentry_base* p0);

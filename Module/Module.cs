@@ -604,7 +604,7 @@ internal partial class Module
 		return (*lp != 0) ? (lp + 1) : lp;
 	}
 
-	public static unsafe void aca(uint dwExceptionCode, uint dwExceptionFlags)
+	public static unsafe void AtlRaiseException(uint dwExceptionCode, uint dwExceptionFlags)
 	{
 		RaiseException(dwExceptionCode, dwExceptionFlags, 0u, null);
 	}
@@ -613,7 +613,7 @@ internal partial class Module
 	/// E_OUTOFMEMORY is turned into an MFC memory exception. Any other HRESULT becomes an OLE
 	/// exception. Both calls throw, so the second is reached only for other codes.
 	/// </summary>
-	public static void acb(int hr)
+	public static void AtlThrowImpl(int hr)
 	{
 		if (hr == -2147024882)
 		{
@@ -627,7 +627,7 @@ internal partial class Module
 	/// already negative as an int is passed through unchanged. Any other code gets 0x80070000 ORed
 	/// into its low 16 bits. For example, 5 becomes 0x80070005.
 	/// </summary>
-	public static void acc()
+	public static void AtlThrowLastWin32()
 	{
 		uint code;
 		code = GetLastError();
@@ -640,7 +640,7 @@ internal partial class Module
 		{
 			dwErr = (code & 0xFFFFu) | 0x80070000u;
 		}
-		acb((int)dwErr);
+		AtlThrowImpl((int)dwErr);
 	}
 
 	[SpecialName]
@@ -709,7 +709,7 @@ internal partial class Module
 		hr = acg((ATL.CComCriticalSection*)h);
 		if (hr < 0)
 		{
-			acb(hr);
+			AtlThrowImpl(hr);
 		}
 		return h;
 	}
@@ -795,7 +795,7 @@ internal partial class Module
 	/// <summary>
 	/// Same mapping as the throwing variant above, but the HRESULT is returned instead of thrown.
 	/// </summary>
-	public static int adj()
+	public static int AtlHresultFromLastError()
 	{
 		uint code;
 		code = GetLastError();
@@ -814,7 +814,7 @@ internal partial class Module
 	/// <summary>
 	/// Maps a given Win32 error code to an HRESULT without reading the thread's last error.
 	/// </summary>
-	public static int adk(uint nError)
+	public static int AtlHresultFromWin32(uint nError)
 	{
 		uint dwErr;
 		if ((int)nError <= 0)
@@ -866,7 +866,7 @@ internal partial class Module
 		*(char**)h = pszCopy;
 		if (null != *(char**)src && null == pszCopy)
 		{
-			acb(-2147024882);
+			AtlThrowImpl(-2147024882);
 		}
 		return h;
 	}
@@ -1011,8 +1011,9 @@ internal partial class Module
 
 	/// <summary>
 	/// Sets up the module record. The size field is 36, the lock count at offset 8 and the field at
-	/// 12 start at zero, and the instance is stored in uo. If the critical section at offset 16
-	/// fails to initialise, only the flag ty is set and construction still completes.
+	/// 12 start at zero, and the instance is stored in _pAtlModule. If the critical section at
+	/// offset 16 fails to initialise, only the flag m_bInitFailed is set and construction still
+	/// completes.
 	/// </summary>
 	[SpecialName]
 	public static unsafe ATL.CAtlModule* aem(ATL.CAtlModule* h)
@@ -1023,10 +1024,10 @@ internal partial class Module
 		*(int*)moduleInfo = 36;
 		*(int*)((byte*)h + 12) = 0;
 		*(int*)((byte*)h + 8) = 0;
-		uo = h;
+		_pAtlModule = h;
 		if (acg((ATL.CComCriticalSection*)((byte*)h + 16)) < 0)
 		{
-			ty = true;
+			m_bInitFailed = true;
 		}
 		*(int*)((byte*)h + 40) = 0;
 		return h;
@@ -1427,7 +1428,7 @@ internal partial class Module
 	/// Returns how many characters lead up to the file-name part of a path. That is the offset just
 	/// past the last '\\', '/' or ':'. A null path gives 0.
 	/// </summary>
-	public static unsafe uint ahi(char* lpszPathName)
+	public static unsafe uint AtlGetDirLen(char* lpszPathName)
 	{
 		uint result;
 		if (null == lpszPathName)
@@ -1475,7 +1476,7 @@ internal partial class Module
 	/// which returns S_OK and makes repeated calls harmless. Any size other than 44 is rejected
 	/// with E_INVALIDARG.
 	/// </summary>
-	public static unsafe int ahr(ATL._ATL_WIN_MODULE70* pWinModule, HINSTANCE__* hInst)
+	public static unsafe int AtlWinModuleTerm(ATL._ATL_WIN_MODULE70* pWinModule, HINSTANCE__* hInst)
 	{
 		int result;
 		if (null == pWinModule)
@@ -1517,7 +1518,7 @@ internal partial class Module
 	/// Initialises the same record. It requires the size field to already be 44, otherwise it
 	/// returns E_INVALIDARG. The return value is the critical section's init result.
 	/// </summary>
-	public static unsafe int ahz(ATL._ATL_WIN_MODULE70* pWinModule)
+	public static unsafe int AtlWinModuleInit(ATL._ATL_WIN_MODULE70* pWinModule)
 	{
 		int result;
 		if (null == pWinModule)
@@ -2343,13 +2344,13 @@ internal partial class Module
 			*(sbyte**)h = pTarget;
 			if (null == pTarget)
 			{
-				acb(-2147024882);
+				AtlThrowImpl(-2147024882);
 			}
 		}
 		// A failed conversion throws the last Win32 error as an HRESULT.
 		if (WideCharToMultiByte(nCodePage, 0u, psz, nLength, *(sbyte**)h, nBytes, null, null) == 0)
 		{
-			acc();
+			AtlThrowLastWin32();
 		}
 	}
 
@@ -2574,7 +2575,7 @@ internal partial class Module
 		pBuffer = (sbyte*)malloc(nBytes);
 		if (null == pBuffer)
 		{
-			acb(-2147024882);
+			AtlThrowImpl(-2147024882);
 		}
 		*(sbyte**)h = pBuffer;
 	}
@@ -2585,7 +2586,7 @@ internal partial class Module
 		pBuffer = (sbyte*)malloc(nBytes);
 		if (null == pBuffer)
 		{
-			acb(-2147024882);
+			AtlThrowImpl(-2147024882);
 		}
 		*(sbyte**)h = pBuffer;
 	}
@@ -2596,7 +2597,7 @@ internal partial class Module
 		pBuffer = (sbyte*)malloc(nBytes);
 		if (null == pBuffer)
 		{
-			acb(-2147024882);
+			AtlThrowImpl(-2147024882);
 		}
 		*(sbyte**)h = pBuffer;
 	}
@@ -2607,7 +2608,7 @@ internal partial class Module
 		pBuffer = (byte*)malloc(nBytes);
 		if (null == pBuffer)
 		{
-			acb(-2147024882);
+			AtlThrowImpl(-2147024882);
 		}
 		*(byte**)h = pBuffer;
 	}
