@@ -1063,7 +1063,6 @@ Public Class cDSP
     ''' </summary>
     Public Function SwitchKernel(ByVal State As Boolean) As Boolean Implements IDSP.SwitchKernel
         Dim sa As String() = {""}
-        Dim KernelVersion As MathWorks.MATLAB.NET.Arrays.MWArray
         If State Then
             If Me.DLL_LOADED = False Then
                 ' The previous error is cleared so KernelLoadError reflects only this attempt.
@@ -1071,8 +1070,7 @@ Public Class cDSP
                 Try
                     DSP_Link = New MIMOModel.MIMOModelClass
                     MathWorks.MATLAB.NET.Utility.MWMCR.InitializeApplication(sa)
-                    KernelVersion = DSP_Link.GetKernelVersion
-                    MyKernelVersion = KernelVersion.ToString
+                    MyKernelVersion = DSP_Link.GetKernelVersion.ToString
                     Me.DLL_LOADED = True
                 Catch ex As Exception
                     Me.DLL_LOADED = False
